@@ -418,8 +418,10 @@ Public Class Form1
 
             Dim SQL__Where_RODZAJ As String = ""
 
-            If CheckBox_VATS.Checked = True Then SQL__Where_RODZAJ = JK_Czy_Puste(SQL__Where_RODZAJ, " and ", True) & " (VaN_Typ = 2) "
-            If CheckBox_VATZ.Checked = True Then SQL__Where_RODZAJ = JK_Czy_Puste(SQL__Where_RODZAJ, " and ", True) & " (VaN_Typ = 1) "
+            If CheckBox_VATS.Checked = True Then SQL__Where_RODZAJ = JK_Czy_Puste(SQL__Where_RODZAJ, " or ", True) & " (VaN_Typ = 2) "
+            If CheckBox_VATZ.Checked = True Then SQL__Where_RODZAJ = JK_Czy_Puste(SQL__Where_RODZAJ, " or ", True) & " (VaN_Typ = 1) "
+
+            If SQL__Where_RODZAJ.Trim <> "" Then SQL_Where = JK_Czy_Puste(SQL_Where, " and ", True) & " ( " & SQL__Where_RODZAJ & " ) "
 
             Dim SQL_NEW As String = ""
             If RadioButton_NEW.Checked = True Then
