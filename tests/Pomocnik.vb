@@ -73,10 +73,12 @@ Public MustInherit Class Pomocnik
     End Sub
 
     ''' <summary>Presses Button_Zapisz and answers the folder dialog: the home folder ("Personal") and OK,
-    ''' or Cancel. Returns the file written there, else Nothing.</summary>
+    ''' or Cancel. Returns the file written there (its path in Plik), else Nothing.</summary>
     Protected Function Eksportuj(ByVal Ok As Boolean) As Xml.Linq.XDocument
         Dim Folder As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-        Dim Przed As String() = IO.Directory.GetFiles(Folder, "Eksport z Optimy*.xml")
+        For Each Stary As String In IO.Directory.GetFiles(Folder, "Eksport z Optimy*.xml")
+            IO.File.Delete(Stary)
+        Next
         Gdy_Otwarte("Browse For Folder", Sub(Okno)
                                               If Ok Then
                                                   Dim Drzewo As TreeView = Okno.Controls.OfType(Of TreeView).First
@@ -86,10 +88,8 @@ Public MustInherit Class Pomocnik
                                               Przycisk(Okno, If(Ok, "OK", "Cancel")).PerformClick()
                                           End Sub)
         Kliknij("Button_Zapisz")
-        Dim Nowe As String() = IO.Directory.GetFiles(Folder, "Eksport z Optimy*.xml").Except(Przed).ToArray
-        If Nowe.Length = 0 Then Return Nothing
-        Plik = Nowe.Single
-        Return Xml.Linq.XDocument.Load(Plik)
+        Plik = IO.Directory.GetFiles(Folder, "Eksport z Optimy*.xml").SingleOrDefault
+        Return If(Plik Is Nothing, Nothing, Xml.Linq.XDocument.Load(Plik))
     End Function
 
     Protected Plik As String

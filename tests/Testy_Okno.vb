@@ -12,6 +12,23 @@ Public Class Testy_Okno
         Assert.That(Kontrolka(Of DateTimePicker)("DateTimePicker2").Value.Date, [Is].EqualTo(Dzien(10)))
     End Sub
 
+    <Test> Public Sub Start_Bez_Polaczenia_Konczy_Program()
+        Using Klucz As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\JK_Bibliotekax_3_5\JKOPT2JPK3")
+            Klucz.SetValue("Port", "1")
+        End Using
+        Dim Log As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JK_Bledy.log")
+        IO.File.Delete(Log)
+        Dim Program As Process = Process.Start(New ProcessStartInfo("mono", "JKOPT2JPK3.exe") With {
+            .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False})
+        Try
+            Assert.That(Program.WaitForExit(30000), [Is].True)
+            Assert.That(IO.File.ReadAllText(Log), Does.Contain("Exception while connecting"))
+        Finally
+            If Not Program.HasExited Then Program.Kill()
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKey("Software\JK_Bibliotekax_3_5\JKOPT2JPK3")
+        End Try
+    End Sub
+
     <Test> Public Sub Konfiguracja_Data_Od_Dziala_Po_Nastepnym_Starcie()
         Gdy_Otwarte("Konfiguracja", Sub(Okno)
                                         Dim Parametry As DataGridView = Okno.Controls.Find("DGV_Par_Dodatkowe", True)(0)
