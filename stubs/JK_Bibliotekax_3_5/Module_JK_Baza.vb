@@ -10,7 +10,7 @@ Public Module Module_JK_Baza
     Public _Bledy_Do_Logu As Boolean
     Public _Bledy_Do_Statusu As Boolean
 
-    Public Polaczenie As NpgsqlConnection
+    Private Polaczenie As NpgsqlConnection
     Private Forma_Statusu As Form_Pusta
 
     ''' <summary>Opens the saved connection; Forma.Tag tells whether it opened.</summary>

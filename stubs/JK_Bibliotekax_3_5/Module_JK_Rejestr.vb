@@ -8,7 +8,7 @@ Public Module Module_JK_Rejestr
     Public DGV_Par_Dodatkowe As New ArrayList
 
     ''' <summary>The connection that Ustal_Connection opens: the stand-in database on this machine.</summary>
-    Public Par_Polaczenia As String()() = {New String() {"Serwer", "localhost"}, New String() {"Port", "55432"},
+    Friend Par_Polaczenia As String()() = {New String() {"Serwer", "localhost"}, New String() {"Port", "55432"},
         New String() {"Baza", "cdn_firma"}, New String() {"Uzytkownik", "postgres"}, New String() {"Haslo", ""}}
 
     Private Function Klucz(ByVal _HKLM As Boolean) As RegistryKey
